@@ -440,7 +440,7 @@ L0:
             strContent = JiaMe(DT.Rows(0)("content"))   '加密
             strDisplay = JiaMe(DT.Rows(0)("display").ToString())
             strResult = JiaMe(DT.Rows(0)("result").ToString())
-            sngScore = dt1.Rows(0)("score")
+            sngScore = dt1.Rows(intI)("score")
 
             ' id, score and orderid are joined into the SQL text. The "?" marks are bound in the
             ' order zkzh, content, result, display, kmdm, which must follow the column list.
@@ -482,7 +482,7 @@ L0:
             strDisplay = JiaMe(DT.Rows(0)("display").ToString())
             strResult1 = JiaMe(DT.Rows(0)("result1").ToString())
             strResult2 = JiaMe(DT.Rows(0)("result2").ToString())
-            sngScore = dt1.Rows(0)("score")
+            sngScore = dt1.Rows(intI)("score")
 
             Cmdaccess.CommandText = "insert into fill(id,zkzh,content," &
                 "result1,result2,score,orderid,display,kmdm) " &
@@ -525,7 +525,7 @@ L0:
             Randomize(Second(Now))
             sglOrder = Int(Rnd() * 200)
             strContent = DT.Rows(0)("content")
-            sngScore = dt1.Rows(0)("score")
+            sngScore = dt1.Rows(intI)("score")
 
             Dim strFlag As String
             strFlag = DT.Rows(0)("flag")
@@ -563,7 +563,7 @@ L0:
 
             sglOrder = Int(Rnd() * 200)
             strContent = DT.Rows(0)("content")
-            sngScore = dt1.Rows(0)("score")
+            sngScore = dt1.Rows(intI)("score")
 
             Cmdaccess.CommandText = "insert into windows(testid,zkzh,content,score,orderid,kmdm) " &
                         "values(" & DT.Rows(0)("testid") & ",?,?," &
@@ -618,7 +618,7 @@ L0:
 
             sglOrder = Int(Rnd() * 200)
             strContent = DT.Rows(0)("content")
-            sngScore = dt1.Rows(0)("score")
+            sngScore = dt1.Rows(intI)("score")
             Dim strexp = DT.Rows(0)("exp").ToString()
             Dim strvodpath = DT.Rows(0)("vodpath").ToString()
             Dim strfilename = DT.Rows(0)("filename").ToString()
@@ -657,7 +657,7 @@ L0:
 
             sglOrder = Int(Rnd() * 200)
             strContent = DT.Rows(0)("content")
-            sngScore = dt1.Rows(0)("score")
+            sngScore = dt1.Rows(intI)("score")
             Dim strexp = DT.Rows(0)("exp").ToString()
             Dim strvodpath = DT.Rows(0)("vodpath").ToString()
             Dim strfilename = DT.Rows(0)("filename").ToString()
@@ -695,7 +695,7 @@ L0:
 
             sglOrder = Int(Rnd() * 200)
             strContent = DT.Rows(0)("content")
-            sngScore = dt1.Rows(0)("score")
+            sngScore = dt1.Rows(intI)("score")
             strDisplay = DT.Rows(0)("display").ToString()
             Cmdaccess.CommandText = "insert into vba(testid,zkzh,content,score,orderid,kmdm,display) " &
                                     "values(" & DT.Rows(0)("testid") & ",?,?," &

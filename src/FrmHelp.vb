@@ -1,0 +1,3 @@
+Public Class FrmHelp
+
+End Class

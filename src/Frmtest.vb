@@ -1,0 +1,3 @@
+Public Class Frmtest
+
+End Class
