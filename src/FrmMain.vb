@@ -5,7 +5,8 @@ Imports MySql.Data.MySqlClient
 ''' <summary>
 ''' Main window of the exam client. Each section button and its menu item open the same form, and
 ''' the timer closes this window when the account's stored computer name or IP no longer matches
-''' this machine.
+''' this machine. Each MDI child gets its parent before Show: under Mono, a child whose parent is
+''' set only in its own Load keeps receiving messages after it is closed, which ends the program.
 ''' </summary>
 Public Class FrmMain
 
@@ -41,10 +42,12 @@ Public Class FrmMain
     End Sub
 
     Private Sub ButModifyPass_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButModifyPass.Click
+        Frm修改密码.MdiParent = Me
         Frm修改密码.Show()
     End Sub
 
     Private Sub ButSetEmail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButSetEmail.Click
+        Frm我的信息.MdiParent = Me
         Frm我的信息.Show()
     End Sub
 
@@ -53,6 +56,7 @@ Public Class FrmMain
     End Sub
 
     Private Sub 修改密码ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 修改密码ToolStripMenuItem.Click
+        Frm修改密码.MdiParent = Me
         Frm修改密码.Show()
     End Sub
 
@@ -65,26 +69,32 @@ Public Class FrmMain
     End Sub
 
     Private Sub 提交作业ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 提交作业ToolStripMenuItem.Click
+        Frm选择题.MdiParent = Me
         Frm选择题.Show()
     End Sub
 
     Private Sub 查看成绩ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 查看成绩ToolStripMenuItem.Click
+        Frm填空题.MdiParent = Me
         Frm填空题.Show()
     End Sub
 
     Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
+        Frm我的信息.MdiParent = Me
         Frm我的信息.Show()
     End Sub
 
     Private Sub 关于ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 关于ToolStripMenuItem.Click
+        Frm关于.MdiParent = Me
         Frm关于.Show()
     End Sub
 
     Private Sub 帮助ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles 帮助ToolStripMenuItem1.Click
+        Frm帮助.MdiParent = Me
         Frm帮助.Show()
     End Sub
 
     Private Sub ButHelp_Click(sender As Object, e As EventArgs) Handles ButHelp.Click
+        Frm帮助.MdiParent = Me
         Frm帮助.Show()
     End Sub
 
@@ -141,19 +151,23 @@ L0:
     End Sub
 
     Private Sub ButUpPhoto_Click(sender As Object, e As EventArgs) Handles ButExcel.Click
+        FrmExcel.MdiParent = Me
         FrmExcel.Show()
 
     End Sub
 
     Private Sub 获取积分ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 获取积分ToolStripMenuItem.Click
+        Frm购买积分.MdiParent = Me
         Frm购买积分.Show()
     End Sub
 
     Private Sub 我的信息ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 我的信息ToolStripMenuItem.Click
+        Frm我的信息.MdiParent = Me
         Frm我的信息.Show()
     End Sub
 
     Private Sub 我的足迹ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 我的足迹ToolStripMenuItem.Click
+        Frm学习历程.MdiParent = Me
         Frm学习历程.Show()
 
     End Sub
@@ -163,33 +177,40 @@ L0:
     End Sub
 
     Private Sub 订单查询ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 订单查询ToolStripMenuItem.Click
+        Frm订单查询.MdiParent = Me
         Frm订单查询.Show()
     End Sub
 
     Private Sub But选择题_Click(sender As Object, e As EventArgs) Handles But选择题.Click
+        Frm选择题.MdiParent = Me
         Frm选择题.Show()
 
     End Sub
 
     Private Sub But填空题_Click(sender As Object, e As EventArgs) Handles But填空题.Click
+        Frm填空题.MdiParent = Me
         Frm填空题.Show()
 
     End Sub
 
     Private Sub ButWord_Click(sender As Object, e As EventArgs) Handles ButWord.Click
+        FrmWord题.MdiParent = Me
         FrmWord题.Show()
 
     End Sub
 
     Private Sub ButVBA_Click(sender As Object, e As EventArgs) Handles ButVBA.Click
+        FrmVBA.MdiParent = Me
         FrmVBA.Show()
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        FrmWindows.MdiParent = Me
         FrmWindows.Show()
     End Sub
 
     Private Sub But交卷_Click(sender As Object, e As EventArgs) Handles But交卷.Click
+        FrmSubmitComputer.MdiParent = Me
         FrmSubmitComputer.Show()
     End Sub
 
@@ -198,18 +219,22 @@ L0:
     End Sub
 
     Private Sub Windows题ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Windows题ToolStripMenuItem.Click
+        FrmWindows.MdiParent = Me
         FrmWindows.Show()
     End Sub
 
     Private Sub Word题ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Word题ToolStripMenuItem.Click
+        FrmWord题.MdiParent = Me
         FrmWord题.Show()
     End Sub
 
     Private Sub Excel题ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Excel题ToolStripMenuItem.Click
+        FrmExcel.MdiParent = Me
         FrmExcel.Show()
     End Sub
 
     Private Sub VBA题ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles VBA题ToolStripMenuItem.Click
+        FrmVBA.MdiParent = Me
         FrmVBA.Show()
     End Sub
 

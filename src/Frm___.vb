@@ -157,7 +157,7 @@ Public Class Frm打字题
                     c = 1 '满60秒则置为1，第1秒时已到60秒，所以必须进行一次保存
                     DT.Rows(DQRecord)("fingertime") = RemnantTime
                     DT.Rows(DQRecord)("result") = RT2.Text & ""
-                    Cmd.CommandText = "update finger set result=?,fingertime=" & RemainTime & " where id=" & DT.Rows(DQRecord)("id")
+                    Cmd.CommandText = "update finger set result=?,fingertime=" & RemnantTime & " where id=" & DT.Rows(DQRecord)("id")
                     Cmd.Parameters.Clear()
                     Cmd.Parameters.AddWithValue("@result", RT2.Text & "")
                     Cmd.ExecuteNonQuery()

@@ -153,8 +153,10 @@ Public Class FrmWord题
                         cmdxt.CommandText = "select * from t_syscode where ident='displaygetpoint'"
                         DAxt.Fill(DtInfo)
                         If DtInfo.Rows(0)("svalue") = "1" Then
+                            Frm购买积分.MdiParent = FrmMain
                             Frm购买积分.Show()
                         Else
+                            Frm用邮箱获取积分.MdiParent = FrmMain
                             Frm用邮箱获取积分.Show()
                         End If
                     Else

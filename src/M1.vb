@@ -247,6 +247,7 @@ L0:
             MsgBox("请先验证邮箱！")
             FrmMain.MnuXt.Enabled = False
             FrmMain.MnuSy.Enabled = False
+            Frm我的信息.MdiParent = FrmMain
             Frm我的信息.Show()
         End If
         dt.Clear()

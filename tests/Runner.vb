@@ -17,11 +17,17 @@ Public Module Runner
     <STAThread>
     Public Function Main(args As String()) As Integer
         Dim passed, failed As Integer
+        ' The pointer stays in a corner, clear of the forms, and an exception raised while
+        ' messages are pumped fails the test that was running.
+        Cursor.Position = New Drawing.Point(Screen.PrimaryScreen.Bounds.Width - 1, Screen.PrimaryScreen.Bounds.Height - 1)
+        AddHandler Application.ThreadException, Sub(sender, e) Ui.Errors.Add(e.Exception)
         For Each t As Type In GetType(Runner).Assembly.GetTypes().OrderBy(Function(x) x.Name)
             For Each m As MethodInfo In t.GetMethods().Where(Function(x) x.GetCustomAttributes(GetType(FactAttribute), False).Any()).OrderBy(Function(x) x.MetadataToken)
                 If args.Length > 0 AndAlso Not args.Any(Function(a) (t.Name & "." & m.Name).Contains(a)) Then Continue For
                 Try
                     m.Invoke(If(m.IsStatic, Nothing, Activator.CreateInstance(t)), Nothing)
+                    Ui.Pump(100)
+                    If Ui.Errors.Count > 0 Then Throw Ui.Errors(0)
                     passed += 1
                     Console.WriteLine("PASS " & t.Name & "." & m.Name)
                 Catch ex As Exception
@@ -30,6 +36,7 @@ Public Module Runner
                     Console.WriteLine("FAIL " & t.Name & "." & m.Name & ": " & inner.ToString())
                 Finally
                     Ui.Reset()
+                    Ui.Errors.Clear()
                 End Try
             Next
         Next

@@ -7,6 +7,7 @@ Imports Mono.Data.Sqlite
 ''' </summary>
 Friend Module Ui
     Public ReadOnly Messages As New List(Of String)
+    Public ReadOnly Errors As New List(Of Exception)
     ''' <summary>Answers for Yes/No boxes, taken in turn; Yes when none is left.</summary>
     Public ReadOnly Answers As New Queue(Of DialogResult)
     Private WithEvents BoxTimer As New Timer With {.Interval = 50, .Enabled = True}
