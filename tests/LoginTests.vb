@@ -118,6 +118,7 @@ Public Class LoginTests
         g.TxtEmail.Text = "stu1@localhost"
         g.ButSend.PerformClick()
         Equal("密码已经发送到指定邮箱", g.LblDisplay.Text)
+        Contains("用户是:2021001,密码是:123456", LastMailBody())
         Check(Not g.ButSend.Enabled, "send button waits")
         Equal("将密码发送到邮箱", Scalar("select content from t_log where xh='2021001' order by id desc limit 1"), "log")
     End Sub

@@ -8,6 +8,7 @@ Public Class QuestionTests
         Forms.FrmMain.But选择题.PerformClick()
         Dim f As Frm选择题 = Forms.Frm选择题
         Contains("总共 2 题", f.LblDispNum.Text)
+        Equal("选择题总分为：5 分", f.LblTotalScore.Text)
         Dim id As Object = Local("select id from choice order by orderid limit 1")
         Equal(Scalar("select content from t_choice where id=@p0", id), f.TxtContent.Text, "decrypted question")
         f.OptB.PerformClick()

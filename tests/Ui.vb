@@ -119,6 +119,15 @@ Friend Module Ui
         End Using
     End Function
 
+    ''' <summary>The text of the last message that the SMTP sink printed (setup.sh).</summary>
+    Public Function LastMailBody() As String
+        Dim log As String = IO.File.ReadAllText("/tmp/exam-smtp.log")
+        Dim message As String = log.Substring(log.LastIndexOf("---------- MESSAGE FOLLOWS"))
+        Dim body As String = message.Substring(message.IndexOf(vbLf & vbLf) + 2)
+        body = body.Substring(0, body.IndexOf("------------ END MESSAGE")).Replace(vbLf, "").Trim()
+        Return Text.Encoding.UTF8.GetString(Convert.FromBase64String(body))
+    End Function
+
     Public Sub Check(condition As Boolean, what As String)
         If Not condition Then Throw New AssertException(what)
     End Sub
