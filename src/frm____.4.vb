@@ -295,7 +295,7 @@ Public Class Frm购买积分
 
         Dim strResult As String = OrderQuery.Run("", strOrderNo)
         strResult = MLog.ConverOrderStr(strResult)
-        If strResult.Contains("TRADE_STATE=SUCCESS") Then
+        If strResult.Contains("订单状态=支付成功") Then
             Timer1.Enabled = False
             Cmd.Parameters.Clear()
             Cmd.Parameters.AddWithValue("@outtradeno", strOrderNo)
