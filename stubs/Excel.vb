@@ -64,7 +64,7 @@ Namespace Global.Microsoft.Office.Interop.Excel
         ''' <summary>Reads every worksheet's cells; the file itself is never written.</summary>
         Public Function Open(Filename As String, Optional UpdateLinks As Object = Nothing, Optional [ReadOnly] As Object = Nothing, Optional Format As Object = Nothing, Optional Password As Object = Nothing) As Workbook
             Dim book As New WorkbookClass
-            Using doc As SpreadsheetDocument = SpreadsheetDocument.Open(Filename.Replace("\"c, "/"c), False)
+            Using doc As SpreadsheetDocument = SpreadsheetDocument.Open(Filename, False)
                 Dim part As WorkbookPart = doc.WorkbookPart
                 Dim strings As SharedStringTablePart = part.SharedStringTablePart
                 For Each item As Sheet In part.Workbook.Sheets.Elements(Of Sheet)()

@@ -15,7 +15,7 @@ Namespace Global.Spire.Doc
 
         Public Sub LoadFromFileInReadMode(fileName As String, format As FileFormat)
             Sections.Clear()
-            Using doc As WordprocessingDocument = WordprocessingDocument.Open(fileName.Replace("\"c, "/"c), False)
+            Using doc As WordprocessingDocument = WordprocessingDocument.Open(fileName, False)
                 Dim main As MainDocumentPart = doc.MainDocumentPart
                 Dim styles As New Documents.StyleReader(main)
                 Dim section As New Section
