@@ -103,7 +103,6 @@ Namespace Global.Microsoft.Office.Interop.Excel
 
         Public ReadOnly Property Worksheets(Index As Object) As Worksheet Implements Workbook.Worksheets
             Get
-                If TypeOf Index Is String Then Return Sheets.First(Function(s) s.Name = CStr(Index))
                 Return Sheets(CInt(Index) - 1)
             End Get
         End Property
@@ -134,7 +133,7 @@ Namespace Global.Microsoft.Office.Interop.Excel
 
         Public ReadOnly Property Range(Cell1 As Object) As Object Implements Worksheet.Range
             Get
-                Return New Range(Me, CStr(Cell1).Replace("$", "").ToUpperInvariant())
+                Return New Range(Me, CStr(Cell1).ToUpperInvariant())
             End Get
         End Property
     End Class

@@ -6,9 +6,7 @@ Public Class WxPayApi
 
     Public Shared Function OrderQuery(inputObj As WxPayData, Optional timeOut As Integer = 6) As WxPayData
         Dim outTradeNo As String = Convert.ToString(inputObj.GetValue("out_trade_no"))
-        SyncLock paid
-            If paid.ContainsKey(outTradeNo) Then Return paid(outTradeNo)
-        End SyncLock
+        If paid.ContainsKey(outTradeNo) Then Return paid(outTradeNo)
         Dim result As New WxPayData()
         result.SetValue("out_trade_no", outTradeNo)
         result.SetValue("trade_state", "NOTPAY")
@@ -24,8 +22,6 @@ Public Class WxPayApi
         result.SetValue("cash_fee", cashFee)
         result.SetValue("transaction_id", transactionId)
         result.SetValue("time_end", timeEnd)
-        SyncLock paid
-            paid(outTradeNo) = result
-        End SyncLock
+        paid(outTradeNo) = result
     End Sub
 End Class

@@ -92,13 +92,7 @@ Friend Module Ui
     Private Const Server As String = "server=mysql-host.example;port=5782;database=computerks1;uid=exam_user;pwd=<DB_PASSWORD>"
 
     Public Sub Sql(text As String, ParamArray values() As Object)
-        Using cn As New MySqlConnection(Server), cmd As New MySqlCommand(text, cn)
-            cn.Open()
-            For i As Integer = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            cmd.ExecuteNonQuery()
-        End Using
+        Scalar(text, values)
     End Sub
 
     Public Function Scalar(text As String, ParamArray values() As Object) As Object
