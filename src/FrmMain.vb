@@ -28,7 +28,8 @@ Public Class FrmMain
         Cmd.CommandText = "select * from t_syscode where ident='displaygetpoint'"
         Da.Fill(Dt)
         If Dt.Rows.Count > 0 Then
-
+            获取积分ToolStripMenuItem.Visible = (Dt.Rows(0)("svalue") = "1")
+            订单查询ToolStripMenuItem.Visible = (Dt.Rows(0)("svalue") = "1")
         End If
         Dt.Clear()
         Da.Dispose()

@@ -60,7 +60,7 @@ Public Class Frm我的信息
                 Cmd.CommandText = "insert into t_point_history(xh,outtradeno,points,smoney,cdate) values(@xh,'验证邮箱获取积分',30,0,'" & GetServerDate() & "')"
                 Cmd.ExecuteNonQuery()
 
-                MsgBox("验证邮箱获取了30积分" & vbCrLf & "当前总积分是" & DT.Rows(0)("points").ToString)
+                MsgBox("验证邮箱获取了30积分" & vbCrLf & "当前总积分是" & (DT.Rows(0)("points") + 30).ToString)
             End If
             DT.Clear()
 

@@ -18,7 +18,7 @@ Public Class AccountTests
         Equal("邮件验证码不对，请重新输入", LastMessage())
         f.TxtChkEmail.Text = code.ToLower()
         f.ButChkEmail.PerformClick()
-        Contains("验证邮箱获取了30积分", LastMessage())
+        Equal("验证邮箱获取了30积分" & vbCrLf & "当前总积分是35", LastMessage())
         Equal(35, Scalar("select points from t_student where xh='2021003'"), "30 points")
         Equal(1, Scalar("select count(*) from t_point_history where xh='2021003' and outtradeno='验证邮箱获取积分'"), "history")
         f.ButChkEmail.Enabled = True

@@ -3,6 +3,7 @@ Public Class OrderTests
 
     Private Shared Function BuyPoints() As Frm购买积分
         Login("2021001")
+        Check(Forms.FrmMain.获取积分ToolStripMenuItem.Available, "获取积分 shown")
         Forms.FrmMain.获取积分ToolStripMenuItem.PerformClick()
         Pump()
         Return Forms.Frm购买积分
@@ -55,12 +56,21 @@ Public Class OrderTests
     End Sub
 
     <Fact>
-    Public Sub OrderQuery_ListsHistory_QueriesOwnOrdersOnly_AndCreditsAPaidOne()
+    Public Sub OrderQuery_ShownWhenPointsAreBought_ListsHistory_QueriesOwnOrdersOnly_AndCreditsAPaidOne()
         Sql("delete from t_order where xh='2021001'")
         Sql("delete from t_point_history where xh='2021001'")
         Sql("update t_student set points=0 where xh='2021001'")
         Sql("insert into t_order(xh,outtradeno,ordertime,state,smoney,points) values('2021001','2021001computersyAB100ABC1','2026-12-16 10:00:00','0',500,100)")
+        Sql("update t_syscode set svalue='0' where ident='displaygetpoint'")
+        Try
+            Login("2021001")
+            Check(Not Forms.FrmMain.获取积分ToolStripMenuItem.Available AndAlso Not Forms.FrmMain.订单查询ToolStripMenuItem.Available, "hidden when points are not bought")
+        Finally
+            Sql("update t_syscode set svalue='1' where ident='displaygetpoint'")
+        End Try
+        Reset()
         Login("2021001")
+        Check(Forms.FrmMain.订单查询ToolStripMenuItem.Available, "订单查询 shown")
         Forms.FrmMain.订单查询ToolStripMenuItem.PerformClick()
         Pump()
         Dim f As Frm订单查询 = Forms.Frm订单查询
