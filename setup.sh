@@ -4,7 +4,7 @@
 set -e
 cd "$(dirname "$0")"
 export DEBIAN_FRONTEND=noninteractive
-PACKAGES="mono-complete libmono-sqlite4.0-cil mariadb-server xvfb xauth python3-aiosmtpd xdg-utils"
+PACKAGES="mono-complete libmono-sqlite4.0-cil mariadb-server xvfb xauth python3-aiosmtpd xdg-utils openssl"
 if ! dpkg -s $PACKAGES >/dev/null 2>&1; then
   apt-get update -qq
   apt-get install -y -qq $PACKAGES >/dev/null
@@ -42,8 +42,29 @@ grant all on computerks1.* to 'exam_user'@'%';
 grant all on computerks1.* to 'exam_user'@'localhost';
 SQL
 
-# SMTP sink: prints every message it gets to /tmp/exam-smtp.log.
+# SMTP sink: takes mail for host localhost only after STARTTLS, with a certificate that Mono's
+# store trusts, takes any login, and prints every message it gets to /tmp/exam-smtp.log. Mono's
+# SmtpClient speaks TLS 1.0 only, so the sink accepts it.
+if [ ! -f /etc/exam-smtp/smtp.crt ]; then
+  mkdir -p /etc/exam-smtp
+  openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=localhost" -addext "subjectAltName=DNS:localhost" \
+    -keyout /etc/exam-smtp/smtp.key -out /etc/exam-smtp/smtp.crt 2>/dev/null
+fi
+cert-sync /etc/exam-smtp/smtp.crt >/dev/null
 if ! (exec 3<>/dev/tcp/127.0.0.1/25) 2>/dev/null; then
-  nohup /usr/bin/python3 -m aiosmtpd -n -l 127.0.0.1:25 >> /tmp/exam-smtp.log 2>&1 &
+  nohup /usr/bin/python3 -W ignore -u - >> /tmp/exam-smtp.log 2>&1 <<'PY' &
+import ssl, time
+from aiosmtpd.controller import Controller
+from aiosmtpd.handlers import Debugging
+from aiosmtpd.smtp import AuthResult
+tls = ssl.SSLContext(ssl.PROTOCOL_TLS_SERVER)
+tls.minimum_version = ssl.TLSVersion.TLSv1
+tls.set_ciphers("DEFAULT:@SECLEVEL=0")
+tls.load_cert_chain("/etc/exam-smtp/smtp.crt", "/etc/exam-smtp/smtp.key")
+Controller(Debugging(), hostname="127.0.0.1", port=25, tls_context=tls, require_starttls=True,
+           authenticator=lambda *args: AuthResult(success=True)).start()
+while True:
+    time.sleep(3600)
+PY
   for i in $(seq 20); do (exec 3<>/dev/tcp/127.0.0.1/25) 2>/dev/null && break; sleep 0.5; done
 fi

@@ -82,19 +82,21 @@ Public Class CWindows
                     Case "e2"
                         '0-所有，1-只读，2-隐藏，4-系统
                         Dim ath As Integer = 0
+                        ' cv is "filename,flags", as for e1: the file is named before the first comma.
+                        s = Split(cv, ",")(0)
                         ' CompareMethod.Text makes "+R" match too; "+r" must follow a comma, while
-                        ' "+h" and "+s" match anywhere.
+                        ' "+h" and "+s" match anywhere. Each call sets all the flags found so far.
                         If InStr(cv, ",+r", CompareMethod.Text) > 0 Then
                             ath = ath + 1
-                            IO.File.SetAttributes(strKsDir & "\" & s, IO.FileAttributes.ReadOnly)
+                            IO.File.SetAttributes(strKsDir & "\" & s, ath)
                         End If
                         If InStr(cv, "+h", CompareMethod.Text) > 0 Then
                             ath = ath + 2
-                            IO.File.SetAttributes(strKsDir & "\" & s, IO.FileAttributes.Hidden)
+                            IO.File.SetAttributes(strKsDir & "\" & s, ath)
                         End If
                         If InStr(cv, "+s", CompareMethod.Text) > 0 Then
                             ath = ath + 4
-                            IO.File.SetAttributes(strKsDir & "\" & s, IO.FileAttributes.System)
+                            IO.File.SetAttributes(strKsDir & "\" & s, ath)
                         End If
                 End Select
             Next

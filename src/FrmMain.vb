@@ -115,9 +115,9 @@ Public Class FrmMain
         da.SelectCommand = Cmd
         da.Fill(Dt)
 
-        ' Both sides are strings, so under Option Compare Text this is a text ordering compared
-        ' character by character, not by numeric version parts.
-        If Application.ProductVersion < Dt.Rows(0)("ver").ToString Then
+        ' Versions are compared by their numeric parts, so 1.0.10 is newer than 1.0.9. With no
+        ' version row the value is empty and nothing newer is reported.
+        If Dt.Rows(0)("ver").ToString <> "" AndAlso New Version(Application.ProductVersion) < New Version(Dt.Rows(0)("ver").ToString) Then
             MsgBox("已有新版本，请下载最新版本！")
         Else
             MsgBox("当前已经是最新版本！")
@@ -278,6 +278,8 @@ L0:
         ' Both values must match, and either one differing closes the window. Under Option Compare
         ' Text the comparison ignores case.
         If cname <> Dt.Rows(0)("cname") Or ip <> Dt.Rows(0)("ipaddress") Then
+            ' Stopped first, so that no further tick stacks another box while this one is open.
+            Timer1.Enabled = False
             MsgBox("该账号在另外的计算机上登录，是否泄漏密码？" & vbCrLf & "请及时修改密码，重新登录", vbQuestion)
             Me.Close()
         End If

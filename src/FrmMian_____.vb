@@ -58,11 +58,11 @@ Public Class Frm订单查询
 
     Private Sub DGV1_CurrentCellChanged(sender As Object, e As EventArgs) Handles DGV1.CurrentCellChanged
         On Error Resume Next
-        TxtOrderNo.Text = DT.Rows(DGV1.CurrentRow.Index)("outtradeno")
-        TxtPoints.Text = DT.Rows(DGV1.CurrentRow.Index)("points")
-        TxtMoney.Text = DT.Rows(DGV1.CurrentRow.Index)("smoney") / 100 & "元"
+        TxtOrderNo.Text = DT.DefaultView(DGV1.CurrentRow.Index)("outtradeno")
+        TxtPoints.Text = DT.DefaultView(DGV1.CurrentRow.Index)("points")
+        TxtMoney.Text = DT.DefaultView(DGV1.CurrentRow.Index)("smoney") / 100 & "元"
 
-        TxtDate.Text = DT.Rows(DGV1.CurrentRow.Index)("cdate")
+        TxtDate.Text = DT.DefaultView(DGV1.CurrentRow.Index)("cdate")
         TxtResult.Text = ""
 
     End Sub
@@ -121,6 +121,10 @@ Public Class Frm订单查询
         Cmd.Parameters.Clear()
         Cmd.Parameters.AddWithValue("@xh", strXh)
         DA.Fill(DtTemp)
+        If DtTemp.Rows.Count = 0 Then
+            MsgBox("无订单")
+            Exit Sub
+        End If
         TxtOrderNo.Text = DtTemp.Rows(0)("outtradeno")
         TxtPoints.Text = DtTemp.Rows(0)("points")
         TxtMoney.Text = DtTemp.Rows(0)("smoney") / 100 & "元"

@@ -121,13 +121,15 @@ Public Class FrmSubmitComputer
             columns += 1
         Loop
         DT.Clear()
-        If Display = "选择题答案提示：" Then
+        If InStr(Display, "不正确") = 0 Then
             Display = "选择题答案提示：" & "无错误"
         End If
         Return Display
 ' After the message the function returns Nothing, and the hint text for this section is empty.
+' The choice rows are cleared, so that the fill step starts from an empty DT.
 L0:
         MsgBox(Err.Description & vbCrLf & "submitchoice")
+        DT.Clear()
     End Function
     Function SubmitFill() As String
         On Error GoTo L0
@@ -167,7 +169,7 @@ L0:
             columns += 1
         Loop
         DT.Clear()
-        If Display = "填空题答案提示：" Then
+        If InStr(Display, "不正确") = 0 Then
             Display = "填空题答案提示：" & "无错误"
         End If
         Return Display
@@ -200,6 +202,8 @@ L0:
             ' that row.
             b = DT.Rows(a).Item("flag")
             If b = "1" Then '判断是否分开组
+                ' The pool holds this row's characters only.
+                ArrListDa.Clear()
                 Dim t As Integer = str2.Length
                 str3 = 1
                 Do While str3 <= t
@@ -361,6 +365,7 @@ L0:
                         If File.Exists(strKsDir & "\" & MyStr) Then
                             sr = New StreamReader(strKsDir & "\" & MyStr)
                             strRead = sr.ReadToEnd
+                            sr.Close()
                             strRead = UCase(strRead)
                             strCvalue = UCase(strCvalue)
                             For intPos = 1 To Len(strCvalue)
@@ -711,6 +716,8 @@ L0:
                             End If
                     End Select
                 Next
+                ' Fill appends, so the next workbook's rows must not join these.
+                dtDetail.Clear()
             End If
         Next
         oBook.Quit()
@@ -816,9 +823,12 @@ L0:
                     End Select
 
                 Next
+                dtDetail.Clear()
+                ' Only a workbook opened above is closed, and once only.
+                oBook.CalculateBeforeSave = False
+                TempWorkbook.Close(False)
+                TempWorkbook = Nothing
             End If
-            oBook.CalculateBeforeSave = False
-            TempWorkbook.Close(False)
         Next
         oBook.Quit()
         If strDisplay = "" Then
@@ -829,7 +839,10 @@ L0:
         SubmitVBA = strDisplay
         Exit Function
 L0:
-        ' Shows the message and returns only the display text of the first vba row.
+        ' Closes what is open, shows the message and returns only the display text of the first vba
+        ' row.
+        If TempWorkbook IsNot Nothing Then TempWorkbook.Close(False)
+        If oBook IsNot Nothing Then oBook.Quit()
         MsgBox("可能Excel版本不对，则不能判VBA题，此版本是需要安装Excel 2010。" & vbCrLf & "或者是命令按钮控件不存在，请参照答案提示。")
         SubmitVBA = strdis
     End Function

@@ -96,7 +96,7 @@ Public Class Frm登录
         Cmd.Parameters.Clear()
         Cmd.Parameters.AddWithValue("@ver", strVer)
         DA.Fill(DT)
-        If Application.ProductVersion < strVer Then  '比数据库中的版本高，说明不是最新版本
+        If strVer <> "" AndAlso New Version(Application.ProductVersion) < New Version(strVer) Then  '比数据库中的版本高，说明不是最新版本
             LblLink.Visible = True
             FrmMain.LblLink.Visible = True
             ' must = "1" blocks the login. OK is disabled, and the shared DT and DA are disposed,

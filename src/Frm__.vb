@@ -27,9 +27,9 @@ Public NotInheritable Class Frm关于
         ' assignment.
         LblVerNew.Left = LblVerOld.Left + LblVerOld.Width + 20
         ' An aggregate query always returns one row, so Rows(0) exists. With no versions the value
-        ' is DBNull, shown as empty, and the link stays hidden.
+        ' is DBNull, shown as empty, and the link stays hidden. Versions compare by numeric parts.
         LblVerNew.Text = "最新版本号:" & Dt.Rows(0).Item("ver").ToString
-        If Application.ProductVersion < Dt.Rows(0).Item("ver").ToString Then
+        If Dt.Rows(0).Item("ver").ToString <> "" AndAlso New Version(Application.ProductVersion) < New Version(Dt.Rows(0).Item("ver").ToString) Then
             LblLink.Visible = True
         End If
 
@@ -47,7 +47,7 @@ Public NotInheritable Class Frm关于
         Dad.SelectCommand = Cmd
         Dim Ver As String
         Dim FileName As String
-        FBD.ShowDialog()
+        If FBD.ShowDialog() <> DialogResult.OK Then Exit Sub
         FileName = FBD.SelectedPath
         '查询最新版本
         Cmd.CommandText = "select max(ver) as ver from t_version where app='0'"

@@ -26,8 +26,10 @@ Public Class Frm填空题
 
         Cmd.Connection = CnDbAccess      ' Cmd操作用那个数据库
         DA.SelectCommand = Cmd           '适配器使用那个命令
-        ' This sum covers every row of fill, not only the current kmdm.
-        Cmd.CommandText = "select sum(score) as totalscore from fill"
+        ' The sum covers the rows of the current kmdm, the questions shown below.
+        Cmd.CommandText = "select sum(score) as totalscore from fill where kmdm=?"
+        Cmd.Parameters.Clear()
+        Cmd.Parameters.AddWithValue("@kmdm", strKmDm & "")
         DA.Fill(DT)
         LblTotalScore.Text = "填空题总分为：" & (DT.Rows(0).Item("totalscore")) & " 分"
         ' The DataTable is reused, so the sum row must go before the questions are loaded;

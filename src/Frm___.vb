@@ -50,8 +50,8 @@ Public Class Frm打字题
         DispNum()   '显示第一条
     End Sub
 
-    Private Sub RT2_KeyDown(KeyCode As Integer, Shift As Integer)
-        If Shift = 2 Then '不可使用复制键
+    Private Sub RT2_KeyDown(sender As Object, e As KeyEventArgs) Handles RT2.KeyDown
+        If e.Control Then '不可使用复制键
             Clipboard.Clear() ' 清空剪贴板
             Clipboard.SetText("不可使用复制键")
         End If
@@ -101,7 +101,7 @@ Public Class Frm打字题
     Private Sub UpdateFinger()
         If DT.Rows.Count = 0 Then Exit Sub
         DT.Rows(DQRecord)("result") = RT2.Text & ""
-        DT.Rows(DQRecord)("fingertime") = RemnantTime
+        DT.Rows(0)("fingertime") = RemnantTime
         Cmd.CommandText = "update finger set result=? where id=" & DT.Rows(DQRecord)("id")
         Cmd.Parameters.Clear()
         ' OLE DB binds ? placeholders by position, so only the order of parameters matters.
@@ -132,8 +132,8 @@ Public Class Frm打字题
         TxtDisplay.Width = Me.Width - 40
         RT1.Width = Me.Width - 20
         RT2.Width = RT1.Width
-        RT2.Top = RT1.Top + RT1.Height
         RT1.Height = ((Me.Height - GB1.Height) / 2) - 100
+        RT2.Top = RT1.Top + RT1.Height
         RT2.Height = RT1.Height
         GB1.Width = RT1.Width
         GB1.Top = RT2.Top + RT2.Height

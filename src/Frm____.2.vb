@@ -42,8 +42,8 @@ Public Class Frm忘记密码
             my_DataTable.Dispose()
             Exit Sub
         Else
-
-            strPassword = my_DataTable.Rows(0).Item("studpassword").ToString()
+            ' The stored password is not mailed back: a new one is drawn, and stored once it is sent.
+            strPassword = GetChkCode() & GetChkCode()
         End If
 
         my_DataTable.Clear()
@@ -79,27 +79,31 @@ Public Class Frm忘记密码
         my_DataTable.Dispose()
         Using Mail As New MailMessage
             Using SmtpMail As New SmtpClient
-                Timer1.Enabled = True
                 With Mail
                     Mail.From = New MailAddress(strMailFrom)
                     Mail.To.Add(strEmail0)
                     SmtpMail.Host = strMailHost
                     '测试邮件
                     .Subject = "回复忘记密码"
-                    .Body = "实验作业提交系统: 用户是:" & strXh & ",密码是:" & strPassword & ",请不要回复此邮件"
+                    .Body = "实验作业提交系统: 用户是:" & strXh & ",新密码是:" & strPassword & ",请不要回复此邮件"
                     .Priority = MailPriority.Normal
                     SmtpMail.Credentials = New System.Net.NetworkCredential(strEmailUser, strEmailPwd)
                     '测试邮件服务器有效性，超时的话，这里会通过CATCH返回失败信息
                     '邮件一旦设置，无法设置失败，一定要控制在20秒内
                     SmtpMail.Timeout = 20000
                     SmtpMail.DeliveryMethod = SmtpDeliveryMethod.Network
+                    SmtpMail.EnableSsl = True
                     '测试发送
                     SmtpMail.Send(Mail)
+                    CmdSel.CommandText = "update t_student set studpassword=@studpassword where xh=@xh"
+                    CmdSel.Parameters.AddWithValue("@studpassword", strPassword)
+                    CmdSel.ExecuteNonQuery()
 
                     LblDisplay.Text = "密码已经发送到指定邮箱"
                 End With
             End Using
         End Using
+        Timer1.Enabled = True
         ButSend.Enabled = False
         strContent = "将密码发送到邮箱"
         WriteLog()

@@ -29,7 +29,7 @@ Public Class Frm设置邮箱
         Cmdsql.Parameters.AddWithValue("@xh", strXh)
         SdaStudent.SelectCommand = Cmdsql
         SdaStudent.Fill(DtbStudent)
-        If OldPassword <> Trim(DtbStudent.Rows(0)("studpassword")) Then
+        If StrComp(OldPassword, Trim(DtbStudent.Rows(0)("studpassword")), CompareMethod.Binary) <> 0 Then
             LblDisplay.Text = "输入密码不对"
             TxtOldPassword.Text = ""
             TxtOldPassword.Focus()

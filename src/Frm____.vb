@@ -65,8 +65,9 @@ Public Class Frm学习历程
     Private Sub DisplayXX()
         If DT.Rows.Count < 0 Then Exit Sub
 
-        ' The grid row index is used as the DT row index, so their orders must match.
-        Me.TxtDate.Text = DT.Rows(intDqRecord).Item("日期").ToString
-        Me.TxtLog.Text = "在计算机【 " & DT.Rows(intDqRecord).Item("计算机").ToString & "】进行了【" & DT.Rows(intDqRecord).Item("记事").ToString & "】操作"
+        ' The grid shows DT's default view, which a click on a column header sorts, so the grid row
+        ' index is an index into that view.
+        Me.TxtDate.Text = DT.DefaultView(intDqRecord).Item("日期").ToString
+        Me.TxtLog.Text = "在计算机【 " & DT.DefaultView(intDqRecord).Item("计算机").ToString & "】进行了【" & DT.DefaultView(intDqRecord).Item("记事").ToString & "】操作"
     End Sub
 End Class

@@ -95,6 +95,7 @@ Public Class Frm用邮箱获取积分
                     smtpClient.Timeout = 10000
                     ' 选择发送邮件的方式。SmtpDeliveryMethod.Network为直接使用 smtp 域名发送到对方邮件服务器。
                     smtpClient.DeliveryMethod = SmtpDeliveryMethod.Network
+                    smtpClient.EnableSsl = True
                     Try
                         '开始发送邮件
                         smtpClient.Send(newMailMessage)

@@ -45,6 +45,7 @@ Public Class FrmWord题
             ButPrevious.Enabled = False
             ButNext.Enabled = False
             ButLast.Enabled = False
+            ButHelp.Visible = False
             DQRecord = 0
 
             RT1.Text = "无Word题"
@@ -190,11 +191,9 @@ Public Class FrmWord题
         Else
             s = DT.Rows(DQRecord)("exp")
         End If
-        ' The browser is loaded with about:blank first so that Document exists before Write is
-        ' called.
-        FrmHelp.WbHelp.Navigate("about:blank")
-        FrmHelp.WbHelp.Document.Write(s)
-        FrmHelp.WbHelp.Refresh()
+        ' DocumentText loads the text itself once the browser is ready, so nothing waits on a
+        ' navigation.
+        FrmHelp.WbHelp.DocumentText = s
     End Sub
 
 End Class

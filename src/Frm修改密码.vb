@@ -8,7 +8,7 @@ Public Class Frm修改密码
         Dim OldPassword As String = TxtOldPassword.Text
         Dim strPassword As String = TxtNewPassword.Text
         Dim strPassword1 As String = TxtNewPassword1.Text
-        If strPassword <> strPassword1 Then
+        If StrComp(strPassword, strPassword1, CompareMethod.Binary) <> 0 Then
             LblDisplay.Text = "两次密码输入不一致，请重新输入"
             TxtNewPassword.Focus()
             Return
@@ -21,7 +21,7 @@ Public Class Frm修改密码
         Cmdsql.Parameters.AddWithValue("@xh", strXh)
         SdaStudent.SelectCommand = Cmdsql
         SdaStudent.Fill(DtbStudent)
-        If OldPassword <> Trim(DtbStudent.Rows(0)("studpassword")) Then
+        If StrComp(OldPassword, Trim(DtbStudent.Rows(0)("studpassword")), CompareMethod.Binary) <> 0 Then
             LblDisplay.Text = "原密码不对"
             TxtOldPassword.Text = ""
             TxtOldPassword.Focus()

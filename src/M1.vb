@@ -83,7 +83,7 @@ Module M1
             Return Nothing
         End If
         Dim KeyEnd As Integer = InStr(KeyStart + 1, FileReader, vbNewLine, CompareMethod.Text)
-        If KeyEnd <= 0 Then KeyEnd = FileReader.Length
+        If KeyEnd <= 0 Then KeyEnd = FileReader.Length + 1
         Dim KeyValue As String = Mid(FileReader, KeyStart + KeyName.Length + vbNewLine.Length + 1, KeyEnd - KeyStart - vbNewLine.Length - KeyName.Length - 1).TrimEnd
         If InStr(KeyValue, vbNewLine, CompareMethod.Binary) > 1 Then KeyValue = Split(KeyValue, vbNewLine)(0)
         If InStr(KeyValue, ";", CompareMethod.Binary) > 1 Then
@@ -97,14 +97,14 @@ Module M1
         If FileReader = vbNullString Then Return False
         If KeyName = vbNullString Then Return False
         Dim StringArr As String() = Split(FileReader, vbNewLine)
-        Dim IniArr_Section_i As Integer, IniArr_Section_Int As Integer = 0
+        Dim IniArr_Section_i As Integer, IniArr_Section_Int As Integer = -1
         For IniArr_Section_i = 0 To StringArr.Length - 1
             If Section = Split(StringArr(IniArr_Section_i), ";")(0).TrimEnd.Replace("[", "").Replace("]", "") Then
                 IniArr_Section_Int = IniArr_Section_i
                 Exit For
             End If
         Next
-        If IniArr_Section_Int = 0 Then Return False
+        If IniArr_Section_Int = -1 Then Return False
         Dim IniArr_Key_i As Integer
         For IniArr_Key_i = IniArr_Section_Int + 1 To StringArr.Length - 1
             If Split(Split(StringArr(IniArr_Key_i), ";")(0).Trim, "=")(0) = KeyName And Not Split(StringArr(IniArr_Key_i), ";")(0).Trim = "" Then
@@ -118,7 +118,7 @@ Module M1
                 Return True
             End If
         Next
-        StringArr(StringArr.Length - 1 - 1) &= vbNewLine & KeyName & "=" & Value
+        StringArr(StringArr.Length - 1 - If(StringArr(StringArr.Length - 1) = "", 1, 0)) &= vbNewLine & KeyName & "=" & Value
         FileReader = Join(StringArr, vbNewLine)
         Return True
     End Function
@@ -226,7 +226,7 @@ L0:
         Dim rndBytes(3) As Byte
         For i = 1 To 4
             rng.GetBytes(rndBytes)
-            sjstr &= coders(CInt(BitConverter.ToUInt32(rndBytes, 0) Mod 36UI))
+            sjstr &= coders(CInt(BitConverter.ToUInt32(rndBytes, 0) Mod CUInt(coders.Length)))
         Next
         Return sjstr
     End Function

@@ -10,6 +10,7 @@ Module M2
     Public FlagSybgFile As Boolean
     Public strXh As String = ""
     Public strClassBh As String = ""
+    Public strSy(,) As String
     Public Function StudLogin(ByVal UserName As String, ByVal Password As String) As Integer
         Dim MyDataAdapter As New MySqlDataAdapter
         Dim MyDataTable As New DataTable
@@ -23,7 +24,7 @@ Module M2
         If MyDataTable.Rows.Count = 0 Then
             StudLogin = 1 '不存在该学号的记录
         Else
-            If MyDataTable.Rows(0).Item("studpassword").ToString <> Password Then
+            If StrComp(MyDataTable.Rows(0).Item("studpassword").ToString, Password, CompareMethod.Binary) <> 0 Then
                 StudLogin = 2 '密码不符合
             Else
                 strClassBh = MyDataTable.Rows(0).Item("classbh") & ""
@@ -36,7 +37,6 @@ Module M2
         Dim MyDataTable As New DataTable
         Dim i As Integer = 0
         Dim cmd As New MySqlCommand
-        Dim strSy(,) As String
         cmd.Connection = CnDb
         cmd.CommandText = "select xmbh,xmname from t_syxm where kmdm=@kmdm"
         cmd.Parameters.AddWithValue("@kmdm", strKmDm)
@@ -99,8 +99,8 @@ Module M2
         Dim fsia As FileSystemInfo
         Dim listFile() As FileSystemInfo = di.GetFileSystemInfos
         For Each fsia In listFile
-            If fsia.Attributes.ToString.ToLower = "directory" Then
-                totalSize = totalSize + GetDirectorSzie(fsia.FullName)
+            If (fsia.Attributes And FileAttributes.Directory) = FileAttributes.Directory Then
+                totalSize = totalSize + GetDirectorSzie(fsia.FullName) * 1024 * 1024
             Else
                 Try
                     Dim fi As FileInfo = New FileInfo(fsia.FullName)

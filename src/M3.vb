@@ -441,7 +441,7 @@ Module M3
                 Dim objTable As Excel.PivotTable
                 objTable = objSheet.PivotTables(1)
 
-                If objTable(1).Name = cValue Then
+                If objTable.PivotFields(1).Name = cValue Then
                     SubMitExcel = True
                 Else
                 End If

@@ -29,7 +29,7 @@ Public Class OrderQuery
         End If
         Dim result As WxPayData = WxPayApi.OrderQuery(data, 6)
 
-        Return data
+        Return result
     End Function
 
 End Class

@@ -7,6 +7,7 @@ Public Class Frm我的信息
     Dim DT As New DataTable
     Dim Cmd As New MySqlCommand
     Dim strEmailChk As String = ""
+    Dim strEmailSent As String = ""
     Dim intSecond As Integer = 0
 
     Private Sub Frm我的信息_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
@@ -37,7 +38,8 @@ Public Class Frm我的信息
             Exit Sub
         End If
 
-        If UCase(TxtChkEmail.Text) = UCase(strEmailChk) Then
+        ' The code holds only for the address it was sent to.
+        If UCase(TxtChkEmail.Text) = UCase(strEmailChk) And TxtEmail.Text = strEmailSent Then
             MsgBox("邮箱验证通过,请保存！")
             ButSendMail.Enabled = False
             ButChkEmail.Enabled = False
@@ -119,6 +121,7 @@ Public Class Frm我的信息
                     .Subject = "计算机基础实验管理"
 
                     strEmailChk = GetChkCode()
+                    strEmailSent = ReceiveAddress
                     '正文
                     .Body = "邮件验证码是：" & strEmailChk & vbCrLf & "此邮件仅是验证邮件，请不要回复"
                     '优先级
@@ -129,6 +132,7 @@ Public Class Frm我的信息
                 SmtpMail.Credentials = New System.Net.NetworkCredential(strUserName, strPassWord) '用户名、密码
                 SmtpMail.Timeout = 10000
                 SmtpMail.DeliveryMethod = Net.Mail.SmtpDeliveryMethod.Network
+                SmtpMail.EnableSsl = True
                 '发送邮件
                 Try
                     SmtpMail.Send(MyMailMessage)

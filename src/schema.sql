@@ -50,7 +50,7 @@ create procedure sp_updateemail(in username varchar(20), in email varchar(100))
 
 insert into t_syscode (ident, svalue) values
   ('clientname', '计算机基础考试系统'),
-  ('SMTP', '127.0.0.1'),
+  ('SMTP', 'localhost'),
   ('Email', 'exam@localhost'),
   ('EmailUser', 'exam@localhost'),
   ('EmailPwd', ''),

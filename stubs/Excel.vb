@@ -33,7 +33,6 @@ Namespace Global.Microsoft.Office.Interop.Excel
 
     <ComImport(), Guid("00020872-0000-0000-C000-000000000046"), TypeLibType(TypeLibTypeFlags.FDispatchable)>
     Public Interface PivotTable
-        Default ReadOnly Property Item(Index As Object) As Object
     End Interface
 
     Public Class ApplicationClass

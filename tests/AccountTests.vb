@@ -16,6 +16,11 @@ Public Class AccountTests
         f.TxtChkEmail.Text = "####"
         f.ButChkEmail.PerformClick()
         Equal("邮件验证码不对，请重新输入", LastMessage())
+        f.TxtEmail.Text = "other@localhost"
+        f.TxtChkEmail.Text = code
+        f.ButChkEmail.PerformClick()
+        Equal("邮件验证码不对，请重新输入", LastMessage(), "the code of another address")
+        f.TxtEmail.Text = "stu3@localhost"
         f.TxtChkEmail.Text = code.ToLower()
         f.ButChkEmail.PerformClick()
         Equal("验证邮箱获取了30积分" & vbCrLf & "当前总积分是35", LastMessage())
@@ -42,17 +47,20 @@ Public Class AccountTests
         f.Button1.PerformClick()
         Equal("原密码不对", f.LblDisplay.Text)
         f.TxtOldPassword.Text = "123456"
-        f.TxtNewPassword1.Text = "654320"
-        f.Button1.PerformClick()
-        Equal("两次密码输入不一致，请重新输入", f.LblDisplay.Text)
-        f.TxtNewPassword1.Text = "654321"
-        f.Button1.PerformClick()
-        Equal("密码修改完毕！", f.LblDisplay.Text)
+        f.TxtNewPassword.Text = "Pass65"
+        f.TxtNewPassword1.Text = "pass65"
         Try
+            f.Button1.PerformClick()
+            Equal("两次密码输入不一致，请重新输入", f.LblDisplay.Text)
+            f.TxtNewPassword1.Text = "Pass65"
+            f.Button1.PerformClick()
+            Equal("密码修改完毕！", f.LblDisplay.Text)
             Reset()
             Login("2021001", "123456")
             Equal("密码不对,请重新输入", LastMessage())
-            Login("2021001", "654321")
+            Login("2021001", "pass65")
+            Check(Not Forms.FrmMain.Visible, "the case counts")
+            Login("2021001", "Pass65")
             Check(Forms.FrmMain.Visible, "logged in with the new password")
         Finally
             Sql("update t_student set studpassword='123456' where xh='2021001'")
@@ -61,6 +69,7 @@ Public Class AccountTests
 
     <Fact>
     Public Sub History_ListsThisStudentsLog_NewestFirst()
+        Sql("insert into t_log(xh,kmdm,sdatetime,computername,content) values('2021001','001','2020-01-01 08:00:00','PC-OLD','旧记录')")
         Login("2021001")
         Forms.FrmMain.我的足迹ToolStripMenuItem.PerformClick()
         Pump()
@@ -68,6 +77,11 @@ Public Class AccountTests
         Equal(Scalar("select count(*) from t_log where xh='2021001' and kmdm='001'"), f.DGV1.Rows.Count - If(f.DGV1.AllowUserToAddRows, 1, 0), "rows")
         f.DGV1.CurrentCell = f.DGV1.Rows(0).Cells(2)
         Contains("登录计算机基础考试系统", f.TxtLog.Text)
+        f.DGV1.Sort(f.DGV1.Columns(2), ComponentModel.ListSortDirection.Ascending)
+        f.DGV1.CurrentCell = f.DGV1.Rows(1).Cells(2)
+        f.DGV1.CurrentCell = f.DGV1.Rows(0).Cells(2)
+        Equal("2020-01-01 08:00:00", f.TxtDate.Text, "the oldest row, sorted first")
+        Contains("PC-OLD", f.TxtLog.Text)
     End Sub
 
     <Fact>
@@ -114,20 +128,28 @@ Public Class AccountTests
 
     <Fact>
     Public Sub About_ShowsVersions_AndDownloadsTheUpdateFile()
-        Sql("update t_version set data=@p0 where ver='1.0.0'", Text.Encoding.UTF8.GetBytes("zip"))
-        Login("2021001")
-        Forms.FrmMain.关于ToolStripMenuItem.PerformClick()
-        Pump()
-        Dim f As Frm关于 = Forms.Frm关于
-        Equal("当前版本号:1.0.0", f.LblVerOld.Text)
-        Equal("最新版本号:1.0.0", f.LblVerNew.Text)
-        Dim folder As String = IO.Path.GetFullPath("update")
-        IO.Directory.CreateDirectory(folder)
-        IO.File.Delete(folder & "\Client.zip")
-        f.FBD.SelectedPath = folder
-        Click(f.LblLink)
-        Contains("更新文件已下载！", String.Join("|", Messages))
-        Equal("zip", IO.File.ReadAllText(folder & "\Client.zip"), "file written")
-        Contains("更新文件已下载到：" & folder & "\Client.zip", f.TxtAbout.Text)
+        Sql("insert into t_version(ver,app,must,display,memo,filename,data) values('1.0.9','0','0','旧版本','','Client.zip',@p0)", Text.Encoding.UTF8.GetBytes("zip"))
+        Try
+            Login("2021001")
+            Forms.FrmMain.关于ToolStripMenuItem.PerformClick()
+            Pump()
+            Dim f As Frm关于 = Forms.Frm关于
+            Equal("当前版本号:1.0.10", f.LblVerOld.Text)
+            Equal("最新版本号:1.0.9", f.LblVerNew.Text)
+            Check(Not f.LblLink.Visible, "no link: 1.0.9 is older than 1.0.10")
+            Dim folder As String = IO.Path.GetFullPath("update")
+            IO.Directory.CreateDirectory(folder)
+            IO.File.Delete(folder & "\Client.zip")
+            f.FBD.SelectedPath = folder
+            Click(f.LblLink)
+            Check(Not IO.File.Exists(folder & "\Client.zip") AndAlso Messages.Count = 0, "a cancelled folder choice writes nothing")
+            Answers.Enqueue(DialogResult.OK)
+            Click(f.LblLink)
+            Contains("更新文件已下载！", String.Join("|", Messages))
+            Equal("zip", IO.File.ReadAllText(folder & "\Client.zip"), "file written")
+            Contains("更新文件已下载到：" & folder & "\Client.zip", f.TxtAbout.Text)
+        Finally
+            Sql("delete from t_version where ver='1.0.9'")
+        End Try
     End Sub
 End Class

@@ -21,7 +21,14 @@ Public Class LoginTests
         Sql("delete from t_log where xh='2021001'")
         Sql("update t_student set cname='',ipaddress='' where xh='2021001'")
         Local("delete from systeminfo")
-        Login("2021001")
+        Sql("insert into t_windows_environment(testid,type,cvalue) values(1,'e2','a.txt,+r,+h')")
+        Try
+            Login("2021001")
+            Check((IO.File.GetAttributes("c:\2021001\a.txt") And IO.FileAttributes.ReadOnly) <> 0, "a.txt made read-only, and kept so by +h")
+        Finally
+            Sql("delete from t_windows_environment where type='e2'")
+            IO.File.SetAttributes("c:\2021001\a.txt", IO.FileAttributes.Normal)
+        End Try
         Check(Forms.FrmMain.Visible, "main window open")
         Equal("考试系统 当前用户:2021001", Forms.FrmMain.Text, "title")
         Equal("2.0,3.0", Local("select group_concat(score) from (select score from choice order by id)"), "each choice question keeps its own score")
@@ -71,8 +78,12 @@ Public Class LoginTests
             Check(Not Forms.Frm登录.ButOK.Enabled, "OK disabled")
             Check(Forms.Frm登录.LblLink.Visible, "download link shown")
             Check(Not Forms.FrmMain.Visible, "main window stays closed")
+            Sql("update t_version set ver='1.0.9' where ver='9.9.9'")
+            Reset()
+            Login("2021001")
+            Check(Forms.FrmMain.Visible, "1.0.9 is older than the installed 1.0.10")
         Finally
-            Sql("delete from t_version where ver='9.9.9'")
+            Sql("delete from t_version where ver in ('9.9.9','1.0.9')")
         End Try
     End Sub
 
@@ -116,11 +127,17 @@ Public Class LoginTests
         g.ButSend.PerformClick()
         Equal("输入的邮箱与预留的邮箱不一致", g.LblDisplay.Text)
         g.TxtEmail.Text = "stu1@localhost"
-        g.ButSend.PerformClick()
-        Equal("密码已经发送到指定邮箱", g.LblDisplay.Text)
-        Contains("用户是:2021001,密码是:123456", LastMailBody())
-        Check(Not g.ButSend.Enabled, "send button waits")
-        Equal("将密码发送到邮箱", Scalar("select content from t_log where xh='2021001' order by id desc limit 1"), "log")
+        Try
+            g.ButSend.PerformClick()
+            Equal("密码已经发送到指定邮箱", g.LblDisplay.Text)
+            Dim password As Object = Scalar("select studpassword from t_student where xh='2021001'")
+            Check(CStr(password) <> "123456", "the password is reset")
+            Equal("实验作业提交系统: 用户是:2021001,新密码是:" & CStr(password) & ",请不要回复此邮件", LastMailBody())
+            Check(Not g.ButSend.Enabled, "send button waits")
+            Equal("将密码发送到邮箱", Scalar("select content from t_log where xh='2021001' order by id desc limit 1"), "log")
+        Finally
+            Sql("update t_student set studpassword='123456' where xh='2021001'")
+        End Try
     End Sub
 
     ''' <summary>

@@ -29,12 +29,16 @@ Public Class MainTests
         Login("2021001")
         Forms.FrmMain.检查更新ToolStripMenuItem.PerformClick()
         Equal("当前已经是最新版本！", LastMessage())
+        Sql("insert into t_version(ver,app,must,display,memo,filename,data) values('1.0.9','0','0','旧版本','','Client.zip','')")
         Sql("insert into t_version(ver,app,must,display,memo,filename,data) values('9.9.9','0','0','新版本','','Client.zip','')")
         Try
             Forms.FrmMain.检查更新ToolStripMenuItem.PerformClick()
             Equal("已有新版本，请下载最新版本！", LastMessage())
-        Finally
             Sql("delete from t_version where ver='9.9.9'")
+            Forms.FrmMain.检查更新ToolStripMenuItem.PerformClick()
+            Equal("当前已经是最新版本！", LastMessage(), "1.0.9 is older than the installed 1.0.10")
+        Finally
+            Sql("delete from t_version where ver in ('9.9.9','1.0.9')")
         End Try
     End Sub
 

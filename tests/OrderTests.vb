@@ -60,7 +60,7 @@ Public Class OrderTests
         Sql("delete from t_order where xh='2021001'")
         Sql("delete from t_point_history where xh='2021001'")
         Sql("update t_student set points=0 where xh='2021001'")
-        Sql("insert into t_order(xh,outtradeno,ordertime,state,smoney,points) values('2021001','2021001computersyAB100ABC1','2026-12-16 10:00:00','0',500,100)")
+        Sql("insert into t_point_history(xh,outtradeno,points,smoney,cdate) values('2021001','2021001computersyAB100ABC7',100,500,'2026-01-01 00:00:00'),('2021001','2021001computersyAB100ABC8',100,500,'2026-02-01 00:00:00')")
         Sql("update t_syscode set svalue='0' where ident='displaygetpoint'")
         Try
             Login("2021001")
@@ -75,11 +75,19 @@ Public Class OrderTests
         Pump()
         Dim f As Frm订单查询 = Forms.Frm订单查询
         Equal(Scalar("select count(*) from t_point_history where xh='2021001'"), f.DGV1.Rows.Count - If(f.DGV1.AllowUserToAddRows, 1, 0), "history rows")
+        f.DGV1.Sort(f.DGV1.Columns(5), ComponentModel.ListSortDirection.Ascending)
+        f.DGV1.CurrentCell = f.DGV1.Rows(1).Cells(2)
+        f.DGV1.CurrentCell = f.DGV1.Rows(0).Cells(2)
+        Equal("2021001computersyAB100ABC7", f.TxtOrderNo.Text, "the oldest order, sorted first")
         f.TxtOrderNo.Text = "2021002computersyAB100ABC9"
         f.BurQ.PerformClick()
         Equal("只能查询本人订单", LastMessage())
         f.ButGetNewOrder.PerformClick()
+        Equal("无订单", LastMessage())
+        Sql("insert into t_order(xh,outtradeno,ordertime,state,smoney,points) values('2021001','2021001computersyAB100ABC1','2026-12-16 10:00:00','0',500,100)")
+        f.ButGetNewOrder.PerformClick()
         Equal("2021001computersyAB100ABC1", f.TxtOrderNo.Text)
+        Equal("NOTPAY", OrderQuery.Run1("", "2021001computersyAB100ABC1").GetValue("trade_state"), "Run1 returns the query's answer")
         Contains("订单状态=订单未支付", f.TxtResult.Text)
         WxPayApi.MarkPaid("2021001computersyAB100ABC1", 500, "4200000002", "20261216120000")
         f.BurQ.PerformClick()

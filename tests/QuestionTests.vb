@@ -30,9 +30,15 @@ Public Class QuestionTests
     <Fact>
     Public Sub Fill_SavesTheAnswerOnLeavingTheBox()
         Login("2021001")
-        Forms.FrmMain.But填空题.PerformClick()
-        Pump()
+        Local("insert into fill(id,kmdm,score) values(2,'002',6)")
+        Try
+            Forms.FrmMain.But填空题.PerformClick()
+            Pump()
+        Finally
+            Local("delete from fill where kmdm='002'")
+        End Try
         Dim f As Frm填空题 = Forms.Frm填空题
+        Equal("填空题总分为：4 分", f.LblTotalScore.Text, "this subject's questions only")
         Equal("二进制数 1010 等于十进制数____。", f.TxtContent.Text)
         f.TxtDa.Focus()
         f.TxtDa.Text = " 10 "
@@ -67,6 +73,27 @@ Public Class QuestionTests
         Pump()
         Equal("剩余时间:9分0秒", Forms.Frm打字题.LblRemnant.Text)
         Check(Forms.Frm打字题.RT2.Enabled, "answer box open while time is left")
+    End Sub
+
+    <Fact>
+    Public Sub Typing_KeepsTheCountdownAcrossQuestions()
+        Login("2021001")
+        Local("update finger set fingertime=600")
+        Local("insert into finger(id,zkzh,content,score,fingertime,orderid,kmdm,flag) select 2,zkzh,content,score,fingertime,orderid,kmdm,flag from finger where id=1")
+        Try
+            Forms.FrmMain.ButFinger.PerformClick()
+            Pump()
+            Dim f As Frm打字题 = Forms.Frm打字题
+            f.CmdNext.PerformClick()
+            f.Timer1.Interval = 10
+            PumpUntil(Function() f.LblRemnant.Text <> "剩余时间:10分0秒")
+            f.Timer1.Enabled = False
+            Dim left As String = f.LblRemnant.Text
+            f.CmdP.PerformClick()
+            Equal(left, f.LblRemnant.Text, "time spent on the second question is kept")
+        Finally
+            Local("delete from finger where id<>1")
+        End Try
     End Sub
 
     <Fact>

@@ -4,8 +4,8 @@ Imports W = DocumentFormat.OpenXml.Wordprocessing
 Imports S = DocumentFormat.OpenXml.Spreadsheet
 
 ''' <summary>
-''' The local-database stand-in, and the Word, Excel and VBA grading that no screen calls, through
-''' the Spire.Doc and Excel stand-ins on files made here.
+''' The local-database stand-in, and the Word, Excel and VBA grading and the helpers that no screen
+''' calls, through the Spire.Doc and Excel stand-ins on files made here.
 ''' </summary>
 Public Class StandInTests
 
@@ -68,12 +68,13 @@ Public Class StandInTests
         Try
             Local("delete from excel")
             Local("delete from excel1")
-            Local("insert into excel(testid,score,filename) values(7,10,'7.xlsx')")
-            Local("insert into excel1(testid,address,ident,cvalue,rate) values(7,'A1','文本型值','成绩表',0.5),(7,'B2','文本型值','合计',0.5)")
+            Local("insert into excel(testid,score,filename) values(7,10,'7.xlsx'),(8,10,'8.xlsx')")
+            Local("insert into excel1(testid,address,ident,cvalue,rate) values(7,'A1','文本型值','成绩表',0.5),(7,'B2','文本型值','合计',0.5),(8,'A1','文本型值','成绩表',1)")
             MakeXlsx("c:\2021001\7.xlsx")
+            MakeXlsx("c:\2021001\8.xlsx")
             Dim f As FrmSubmitComputer = Grader()
-            Equal("【文本型值：合计做错了，扣5分；】", f.SubmitExcel())
-            Equal(5, Score(f, "sigExcelScore"), "A1 right")
+            Equal("【文本型值：合计做错了，扣5分；】", f.SubmitExcel(), "each workbook by its own rows")
+            Equal(15, Score(f, "sigExcelScore"), "A1 right in both")
         Finally
             Local("delete from systeminfo")
         End Try
@@ -82,10 +83,34 @@ Public Class StandInTests
     <Fact>
     Public Sub SubmitVba_EndsInItsOwnMessageAboutExcel()
         Login("2021001")
+        IO.File.Delete("c:\2021001\1.xlsm")
+        Equal("无错误", Grader().SubmitVBA(), "a missing workbook is skipped")
+        Equal(0, Messages.Count, "no message")
         MakeXlsx("c:\2021001\1.xlsm")
         Dim f As FrmSubmitComputer = Grader()
         Equal(Scalar("select display from t_vba where testid=1"), f.SubmitVBA())
         Contains("可能Excel版本不对，则不能判VBA题", LastMessage())
+    End Sub
+
+    <Fact>
+    Public Sub Helpers_ReadAndSetIni_SizeAFolder_AndListProjects()
+        Equal("v", M1.GetIni("[A]" & vbNewLine & "k=v", "A", "k"), "a key on the last line")
+        Dim ini As String = "[A]" & vbNewLine & "k=v"
+        Check(M1.SetIni(ini, "A", "k", "w"), "a section on the first line")
+        Equal("[A]" & vbNewLine & "k=w", ini)
+        Dim folder As String = IO.Path.GetFullPath("sizes")
+        IO.Directory.CreateDirectory(folder & "/sub")
+        IO.File.WriteAllBytes(folder & "/top.bin", New Byte(1048575) {})
+        IO.File.WriteAllBytes(folder & "/sub/inner.bin", New Byte(1048575) {})
+        Equal(2, M2.GetDirectorSzie(folder), "megabytes, the subfolder's included")
+        Login("2021001")
+        Sql("insert into t_syxm(xmbh,xmname,kmdm) values('S1','实验一','001')")
+        Try
+            M2.GetSy()
+            Equal("S1|实验一", M2.strSy(1, 1) & "|" & M2.strSy(2, 1), "the projects are kept")
+        Finally
+            Sql("delete from t_syxm")
+        End Try
     End Sub
 
     Private Shared Sub MakeDocx(path As String)

@@ -39,6 +39,8 @@ Public Class SubmitTests
         Answer("B", "B", "11", "THE quick")
         Local("insert into finger(id,zkzh,content,score,fingertime,orderid,kmdm,flag,result) select 2,zkzh,content,score,fingertime,orderid,kmdm,'1',result from finger where id=1")
         Local("insert into finger(id,zkzh,content,score,fingertime,orderid,kmdm,flag,result) select 3,zkzh,content,score,fingertime,orderid,kmdm,'3',result from finger where id=1")
+        ' Row 2 leaves "H" and "E" of its answer unmatched; they must not count for row 4.
+        Local("insert into finger(id,zkzh,content,score,fingertime,orderid,kmdm,flag,result) select 4,zkzh,'HE',score,fingertime,orderid,kmdm,'1','' from finger where id=1")
         Try
             Dim f As FrmSubmitComputer = Submit()
             Contains("选择题成绩为:3分", f.TxtScore.Text)

@@ -8,7 +8,10 @@ Imports Mono.Data.Sqlite
 Friend Module Ui
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Errors As New List(Of Exception)
-    ''' <summary>Answers for Yes/No boxes, taken in turn; Yes when none is left.</summary>
+    ''' <summary>
+    ''' Answers for Yes/No boxes and dialogs, taken in turn; Yes, or Cancel for a dialog, when none
+    ''' is left.
+    ''' </summary>
     Public ReadOnly Answers As New Queue(Of DialogResult)
     Private WithEvents BoxTimer As New Timer With {.Interval = 50, .Enabled = True}
 
@@ -30,7 +33,7 @@ Friend Module Ui
                         f.DialogResult = DialogResult.OK
                     End If
                 Case "DialogForm"
-                    f.DialogResult = DialogResult.Cancel
+                    f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.Cancel)
             End Select
         Next
     End Sub
