@@ -4,7 +4,7 @@
 set -e
 cd "$(dirname "$0")"
 export DEBIAN_FRONTEND=noninteractive
-PACKAGES="mono-complete libmono-sqlite4.0-cil mariadb-server xvfb xauth python3-aiosmtpd xdg-utils openssl"
+PACKAGES="mono-complete libmono-sqlite4.0-cil mariadb-server xvfb xauth python3-aiosmtpd xdg-utils openssl ca-certificates"
 if ! dpkg -s $PACKAGES >/dev/null 2>&1; then
   apt-get update -qq
   apt-get install -y -qq $PACKAGES >/dev/null
@@ -42,15 +42,19 @@ grant all on computerks1.* to 'exam_user'@'%';
 grant all on computerks1.* to 'exam_user'@'localhost';
 SQL
 
-# SMTP sink: takes mail for host localhost only after STARTTLS, with a certificate that Mono's
-# store trusts, takes any login, and prints every message it gets to /tmp/exam-smtp.log. Mono's
-# SmtpClient speaks TLS 1.0 only, so the sink accepts it.
+# SMTP sink: takes mail for host localhost only after STARTTLS, with a certificate that the system
+# and Mono's store trust, takes any login, and prints every message it gets to
+# /tmp/exam-smtp.log. Mono's SmtpClient speaks TLS 1.0 only, so the sink accepts it.
 if [ ! -f /etc/exam-smtp/smtp.crt ]; then
   mkdir -p /etc/exam-smtp
   openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=localhost" -addext "subjectAltName=DNS:localhost" \
     -keyout /etc/exam-smtp/smtp.key -out /etc/exam-smtp/smtp.crt 2>/dev/null
 fi
-cert-sync /etc/exam-smtp/smtp.crt >/dev/null
+if ! cmp -s /etc/exam-smtp/smtp.crt /usr/local/share/ca-certificates/exam-smtp.crt; then
+  cp /etc/exam-smtp/smtp.crt /usr/local/share/ca-certificates/exam-smtp.crt
+  update-ca-certificates >/dev/null 2>&1
+  cert-sync /etc/ssl/certs/ca-certificates.crt >/dev/null
+fi
 if ! (exec 3<>/dev/tcp/127.0.0.1/25) 2>/dev/null; then
   nohup /usr/bin/python3 -W ignore -u - >> /tmp/exam-smtp.log 2>&1 <<'PY' &
 import ssl, time
