@@ -6,7 +6,7 @@ Public Class FrmJiuCuo
 
     End Sub
 
-    Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles TxtJiuCuo.TextChanged
+    Private Sub TxtJiuCuo_TextChanged(sender As Object, e As EventArgs) Handles TxtJiuCuo.TextChanged
 
     End Sub
 

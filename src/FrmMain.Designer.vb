@@ -46,8 +46,8 @@ Partial Class FrmMain
         Me.退出ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TestToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MnuSy = New System.Windows.Forms.ToolStripMenuItem()
-        Me.提交作业ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.查看成绩ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.选择题ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.填空题ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.打字题ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Windows题ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Word题ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -302,22 +302,22 @@ Partial Class FrmMain
         '
         'MnuSy
         '
-        Me.MnuSy.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.提交作业ToolStripMenuItem, Me.查看成绩ToolStripMenuItem, Me.打字题ToolStripMenuItem, Me.Windows题ToolStripMenuItem, Me.Word题ToolStripMenuItem, Me.Excel题ToolStripMenuItem, Me.VBA题ToolStripMenuItem, Me.ToolStripMenuItem1, Me.交卷ToolStripMenuItem})
+        Me.MnuSy.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.选择题ToolStripMenuItem, Me.填空题ToolStripMenuItem, Me.打字题ToolStripMenuItem, Me.Windows题ToolStripMenuItem, Me.Word题ToolStripMenuItem, Me.Excel题ToolStripMenuItem, Me.VBA题ToolStripMenuItem, Me.ToolStripMenuItem1, Me.交卷ToolStripMenuItem})
         Me.MnuSy.Name = "MnuSy"
         Me.MnuSy.Size = New System.Drawing.Size(74, 38)
         Me.MnuSy.Text = "考试"
         '
-        '提交作业ToolStripMenuItem
+        '选择题ToolStripMenuItem
         '
-        Me.提交作业ToolStripMenuItem.Name = "提交作业ToolStripMenuItem"
-        Me.提交作业ToolStripMenuItem.Size = New System.Drawing.Size(241, 38)
-        Me.提交作业ToolStripMenuItem.Text = "选择题"
+        Me.选择题ToolStripMenuItem.Name = "选择题ToolStripMenuItem"
+        Me.选择题ToolStripMenuItem.Size = New System.Drawing.Size(241, 38)
+        Me.选择题ToolStripMenuItem.Text = "选择题"
         '
-        '查看成绩ToolStripMenuItem
+        '填空题ToolStripMenuItem
         '
-        Me.查看成绩ToolStripMenuItem.Name = "查看成绩ToolStripMenuItem"
-        Me.查看成绩ToolStripMenuItem.Size = New System.Drawing.Size(241, 38)
-        Me.查看成绩ToolStripMenuItem.Text = "填空题"
+        Me.填空题ToolStripMenuItem.Name = "填空题ToolStripMenuItem"
+        Me.填空题ToolStripMenuItem.Size = New System.Drawing.Size(241, 38)
+        Me.填空题ToolStripMenuItem.Text = "填空题"
         '
         '打字题ToolStripMenuItem
         '
@@ -466,8 +466,8 @@ Partial Class FrmMain
     Friend WithEvents 修改密码ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 退出ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MnuSy As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents 提交作业ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents 查看成绩ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 选择题ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 填空题ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 帮助ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 帮助ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 关于ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

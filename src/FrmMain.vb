@@ -69,12 +69,12 @@ Public Class FrmMain
         Me.Close()
     End Sub
 
-    Private Sub 提交作业ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 提交作业ToolStripMenuItem.Click
+    Private Sub 选择题ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 选择题ToolStripMenuItem.Click
         Frm选择题.MdiParent = Me
         Frm选择题.Show()
     End Sub
 
-    Private Sub 查看成绩ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 查看成绩ToolStripMenuItem.Click
+    Private Sub 填空题ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 填空题ToolStripMenuItem.Click
         Frm填空题.MdiParent = Me
         Frm填空题.Show()
     End Sub
@@ -151,7 +151,7 @@ L0:
 
     End Sub
 
-    Private Sub ButUpPhoto_Click(sender As Object, e As EventArgs) Handles ButExcel.Click
+    Private Sub ButExcel_Click(sender As Object, e As EventArgs) Handles ButExcel.Click
         FrmExcel.MdiParent = Me
         FrmExcel.Show()
 
@@ -173,7 +173,7 @@ L0:
 
     End Sub
 
-    Private Sub ButDownSybg_Click(sender As Object, e As EventArgs) Handles ButFinger.Click
+    Private Sub ButFinger_Click(sender As Object, e As EventArgs) Handles ButFinger.Click
         Frm打字题.Show()
     End Sub
 

@@ -20,7 +20,7 @@ Public Class Frm登录
     Dim DAAccess As New OleDbDataAdapter
     Dim DTAccess As New DataTable
 
-    Private Sub CmdCacel_Click(sender As Object, e As EventArgs) Handles ButCancel.Click
+    Private Sub ButCancel_Click(sender As Object, e As EventArgs) Handles ButCancel.Click
         Me.Close()
 
     End Sub
