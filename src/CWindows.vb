@@ -87,15 +87,15 @@ Public Class CWindows
                         ' CompareMethod.Text makes "+R" match too; "+r" must follow a comma, while
                         ' "+h" and "+s" match anywhere. Each call sets all the flags found so far.
                         If InStr(cv, ",+r", CompareMethod.Text) > 0 Then
-                            ath = ath + 1
+                            ath = ath + IO.FileAttributes.ReadOnly
                             IO.File.SetAttributes(strKsDir & "\" & s, ath)
                         End If
                         If InStr(cv, "+h", CompareMethod.Text) > 0 Then
-                            ath = ath + 2
+                            ath = ath + IO.FileAttributes.Hidden
                             IO.File.SetAttributes(strKsDir & "\" & s, ath)
                         End If
                         If InStr(cv, "+s", CompareMethod.Text) > 0 Then
-                            ath = ath + 4
+                            ath = ath + IO.FileAttributes.System
                             IO.File.SetAttributes(strKsDir & "\" & s, ath)
                         End If
                 End Select

@@ -321,13 +321,13 @@ L0:
                         ' "+R" counts only directly after the comma, while "+H" and "+S" count
                         ' anywhere in cvalue.
                         If InStr(dtT.Rows(sigT1).Item("cvalue"), ",+R") > 0 Then
-                            lngT = lngT + 1
+                            lngT = lngT + FileAttributes.ReadOnly
                         End If
                         If InStr(dtT.Rows(sigT1).Item("cvalue"), "+H") > 0 Then
-                            lngT = lngT + 2
+                            lngT = lngT + FileAttributes.Hidden
                         End If
                         If InStr(dtT.Rows(sigT1).Item("cvalue"), "+S") > 0 Then
-                            lngT = lngT + 4
+                            lngT = lngT + FileAttributes.System
                         End If
                         strCvalue = ""
                         For intPos = 1 To Len(strAddress)
@@ -342,7 +342,7 @@ L0:
                             ' Archive 32. "a.txt,+R+H" needs 35. A file without the archive bit,
                             ' or with any other attribute, fails. A missing file scores nothing
                             ' and adds no hint.
-                            If lngT + 32 = My.Computer.FileSystem.GetFileInfo(strKsDir & "\" & strCvalue).Attributes Then
+                            If lngT + FileAttributes.Archive = My.Computer.FileSystem.GetFileInfo(strKsDir & "\" & strCvalue).Attributes Then
                                 sigWindowsScore += dtT.Rows(sigT1).Item("rate") * DT.Rows(sigT0).Item("score")
                             Else
                                 Display = Display & "【改文件属性：" & strAddress & "做错了，扣" & dtT.Rows(sigT1).Item("rate") * DT.Rows(sigT0).Item("score") & "分；】"
@@ -420,7 +420,7 @@ L0:
         Dim tep, cr As String
         For i = 0 To dtM.Rows.Count - 1
             If System.IO.File.Exists(strKsDir & "\" & dtM.Rows(i).Item("testid") & ".docx") Then
-                doc.LoadFromFileInReadMode(strKsDir & "\" & dtM.Rows(i).Item("testid") & ".docx", CType(27, FileFormat))
+                doc.LoadFromFileInReadMode(strKsDir & "\" & dtM.Rows(i).Item("testid") & ".docx", FileFormat.Docx)
                 cmdDetail.CommandText = "select * from word1 where testid=?"
                 cmdDetail.Parameters.AddWithValue("@testid", dtM.Rows(i).Item("testid"))
                 daDetail.Fill(dtDetail)

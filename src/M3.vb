@@ -120,19 +120,19 @@ Module M3
 
                 '只读
                 If InStr(cValue, ",+R") > 0 Then
-                    abc = abc + 1
+                    abc = abc + IO.FileAttributes.ReadOnly
                 Else
                 End If
 
                 '隐藏
                 If InStr(cValue, "+H") > 0 Then
-                    abc = abc + 2
+                    abc = abc + IO.FileAttributes.Hidden
                 Else
                 End If
 
                 '系统
                 If InStr(cValue, "+S") > 0 Then
-                    abc = abc + 4
+                    abc = abc + IO.FileAttributes.System
                 Else
                 End If
 
@@ -155,7 +155,7 @@ Module M3
 
                     ' Archive (32) is always expected, and the match is exact, so any extra
                     ' attribute fails. Example: ",+R,+H" needs 1 + 2 + 32 = 35.
-                    If abc + 32 = CInt(strFile.Attributes) Then
+                    If abc + IO.FileAttributes.Archive = CInt(strFile.Attributes) Then
                         SubMitWindows = True
                     Else
                     End If
