@@ -10,9 +10,11 @@ Public Class WxPayConfig
     ''' </summary>
     Public Shared Function GetConfig() As IConfig
         If config Is Nothing Then
-            If config Is Nothing Then
-                config = New DemoConfig()
-            End If
+            SyncLock syncRoot
+                If config Is Nothing Then
+                    config = New DemoConfig()
+                End If
+            End SyncLock
         End If
         Return config
     End Function
