@@ -25,7 +25,7 @@ Public Class CWindows
         Dim dt As New DataTable
         Dim rdt As New DataTable
         Dim i, h, k As Integer
-        Dim cv, s0, s As String
+        Dim cv, s As String
         Dim filestream As System.IO.FileStream
         Dim streamWriter As System.IO.StreamWriter
         Dim conn As String
@@ -37,7 +37,6 @@ Public Class CWindows
         i = 0
         k = 0
         conn = ""
-        s0 = ""
         comand.CommandText = "select testid from windows"
         da.Fill(dt)
         For i = 0 To dt.Rows.Count - 1
@@ -117,16 +116,13 @@ Public Class CWindows
         Dim rcomand As New MySqlCommand
         Dim dt As New DataTable
         Dim rdt As New DataTable
-        Dim i, h, k As Integer
-        Dim conn As String
+        Dim i, h As Integer
         '创建建Access数据库连接对象
         comand.Connection = cndbaccess
         da.SelectCommand = comand
         rcomand.Connection = cndb
         rda.SelectCommand = rcomand
         h = 0
-        k = 0
-        conn = ""
         comand.CommandText = "select * from word"
         da.Fill(dt)
         For i = 0 To dt.Rows.Count - 1
@@ -187,16 +183,13 @@ Public Class CWindows
         Dim rcomand As New MySqlCommand
         Dim dt As New DataTable
         Dim rdt As New DataTable
-        Dim i, h, k As Integer
-        Dim conn As String
+        Dim i, h As Integer
         '创建建Access数据库连接对象
         comand.Connection = cndbaccess
         da.SelectCommand = comand
         rcomand.Connection = cndb
         rda.SelectCommand = rcomand
         h = 0
-        k = 0
-        conn = ""
         comand.CommandText = "select * from excel"
         da.Fill(dt)
         For i = 0 To dt.Rows.Count - 1
@@ -248,16 +241,13 @@ Public Class CWindows
         Dim rcomand As New MySqlCommand
         Dim dt As New DataTable
         Dim rdt As New DataTable
-        Dim i, h, k As Integer
-        Dim conn As String
+        Dim i, h As Integer
         '创建建Access数据库连接对象
         comand.Connection = cndbaccess
         da.SelectCommand = comand
         rcomand.Connection = cndb
         rda.SelectCommand = rcomand
         h = 0
-        k = 0
-        conn = ""
         comand.CommandText = "select * from vba"
         da.Fill(dt)
         For i = 0 To dt.Rows.Count - 1

@@ -414,7 +414,6 @@ L0:
         daDetail.Fill(dtM)
         Dim doc As New Document()
         Dim aa As Object
-        Dim bb As Single = 0
         Dim i, j, startaddress As Integer
         Dim txtRange As Spire.Doc.Fields.TextRange
         Dim tep, cr As String
@@ -693,7 +692,7 @@ L0:
         Dim cBook As Excel.Workbook
         Dim cSheet As Excel.Worksheet
         Dim aa As Object
-        Dim i, j, startaddress As Integer
+        Dim i, j As Integer
         Dim cr, ad As String
         For i = 0 To dtM.Rows.Count - 1
             If System.IO.File.Exists(strKsDir & "\" & dtM.Rows(i).Item("testid") & ".xlsx") Then
@@ -745,7 +744,7 @@ L0:
         Dim oBook As New Excel.Application
         Dim oSheet As Excel.Worksheet
         Dim aa As Object
-        Dim i, j, startaddress As Integer
+        Dim i, j As Integer
         Dim cr, tep As String
         For i = 0 To dtM.Rows.Count - 1
             If System.IO.File.Exists(strKsDir & "\" & dtM.Rows(i).Item("testid") & ".xlsm") Then

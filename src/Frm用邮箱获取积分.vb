@@ -130,7 +130,6 @@ Public Class Frm用邮箱获取积分
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        Dim strMailTo As String = ""
         Cmd.Connection = CnDb
         DA.SelectCommand = Cmd
         Cmd.CommandText = "select mailchar,ifgetpoint from t_student where xh=@xh"

@@ -26,8 +26,6 @@ Public Class Frm登录
     End Sub
 
     Private Sub ButOK_Click(sender As Object, e As EventArgs) Handles ButOK.Click
-        Dim strName As String
-        Dim strPassword As String
         Dim intR As Integer
         Dim strVer As String
         Dim strState As String
@@ -211,11 +209,8 @@ Public Class Frm登录
 
     Private Sub Frm登录_Load(sender As Object, e As EventArgs) Handles Me.Load
         Dim i As Integer
-        Dim intR As Integer
-        Dim intIndex As Integer '课程匹配的序号
         Dim CmbIndex As Integer '建立课程下拉菜单
         Dim intR1 As Integer
-        Dim strSearchString As String
 
         FrmMain.Hide()
 
@@ -247,7 +242,6 @@ Public Class Frm登录
         ' is selected, and OK refuses to continue. Setting SelectedIndex raises
         ' SelectedIndexChanged, which replaces M1.strKmDm with the chosen code.
         M1.strKmDm = "001"  '缺省选择001
-        intIndex = 0  '缺省选择第一课程
         CmbIndex = -1  '在下拉菜单中对应strKmDm的序号
         For i = 0 To DT.Rows.Count - 1
             If M1.strKmDm = DT.Rows(i)("kmdm") Then
@@ -369,7 +363,6 @@ L0:
 
 
         Dim dt1 As New DataTable
-        Dim dt2 As New DataTable
 
         ' VB names are case-insensitive, so this local Cmdaccess hides the form's CmdAccess for
         ' the rest of this method.
@@ -381,16 +374,12 @@ L0:
         DA.Fill(dt1)
 
         Dim strContent As String
-        Dim strNo As String
         Dim intI As Integer
         Dim sglOrder As Single
         sglOrder = 0
 
         Dim strDisplay As String = ""
         Dim strResult As String = ""
-        Dim strItem4 = ""
-        Dim strItem5 = ""
-        Dim strItem6 = ""
 
         Dim sngScore As Single
         sngScore = 0
@@ -771,7 +760,6 @@ L0:
             Exit Sub
         End If
         strKsDIR = "c:\" & TxtUserName.Text
-        Dim intR As Integer
         ' A folder that cannot be deleted stops the handler before the "cleared" message.
         If IO.Directory.Exists(strKsDIR) = True Then
             Try

@@ -35,13 +35,8 @@ Module M1
     Public TestID As String
     Public TestType As String
     Public Function My_Connect() As Integer
-        Dim strSer As String = ""
-        Dim strDb As String = ""
-        Dim strUid As String = ""
-        Dim strPwd As String = ""
         Dim strConStr As String = ""
         Dim strPassword As String = ""
-        Dim strPort As String = ""
         strPassword = "<DB_PASSWORD>"
         Try
             strConStr = "database=computersy;server=127.0.0.1;Uid=root;Pwd=" + strPassword + ";"
@@ -139,8 +134,6 @@ Module M1
         Dim DesIv As String = "DESIV000"
         Dim ResultStr As String
 
-        Dim inputByteArray As Byte()
-        inputByteArray = Encoding.Default.GetBytes(SourceStr)
         '建立加密对象的密钥和偏移量，用于DES加密
         Des.Key = Encoding.UTF8.GetBytes(DesKey)
         Des.IV = Encoding.UTF8.GetBytes(DesIv)
@@ -201,9 +194,7 @@ L0:
         Dim arrayProcess() As Process
         Dim i As Integer
         Dim aProcess As Process
-        Dim tmpStr As String
         arrayProcess = Process.GetProcesses()
-        tmpStr = ""
         For i = 0 To arrayProcess.Length - 1
             aProcess = arrayProcess(i)
             If UCase(aProcess.ProcessName) = "WINWORD" Then

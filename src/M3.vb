@@ -21,7 +21,6 @@ Module M3
     ''' and have no leading backslash. Codes not listed return False.
     ''' </summary>
     Private Function SubMitWindows(ByVal cValue As String, ByVal strType As String, ByVal strPath As String) As Boolean
-        Dim s4 As Single
 
         SubMitWindows = False
         '**************************************************************
@@ -279,7 +278,6 @@ Module M3
         Dim objExcel As Excel.Application
         Dim objbook As Excel.Workbook
         Dim objSheet As Excel.Worksheet
-        Dim s4 As Single
         Dim abc As Integer
         Dim strSheet As String = ""
 
@@ -570,8 +568,6 @@ err11:
         Dim objExcel As Excel.Application
         Dim objbook As Excel.Workbook
         Dim objSheet As Excel.Worksheet
-        Dim s4 As Single
-        Dim abc As Integer
         Dim strSheet As String = ""
 
         SubMitVBA = False
