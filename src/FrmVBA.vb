@@ -57,7 +57,7 @@ Public Class FrmVBA
     ''' <summary>
     ''' Undoes the hiding of GB1 done in Load.
     ''' </summary>
-    Private Sub FrmWord题_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+    Private Sub FrmVBA_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
         FrmMain.GB1.Visible = True
     End Sub
 

@@ -66,7 +66,7 @@ Public Class FrmWindows
         Text1.Text = Text1.Text & "考生文件夹为: " & strKsDir & vbCrLf
     End Sub
 
-    Private Sub FrmWord题_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+    Private Sub FrmWindows_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
         FrmMain.GB1.Visible = True
     End Sub
 
