@@ -1,4 +1,4 @@
-''' <summary>Jobs 15 to 17 and 20 to 22: my info, password, history, points by e-mail, help, about.</summary>
+''' <summary>My info, password, history, points by e-mail, help, about.</summary>
 Public Class AccountTests
 
     <Fact>

@@ -1,4 +1,4 @@
-''' <summary>Jobs 1 to 3: the start, the login and clearing the local data.</summary>
+''' <summary>The start, the login and clearing the local data.</summary>
 Public Class LoginTests
 
     <Fact>

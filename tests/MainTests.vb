@@ -1,4 +1,4 @@
-''' <summary>Job 6, the main window, and jobs 23 and 24: the test menu item and quitting.</summary>
+''' <summary>The main window, the test menu item and quitting.</summary>
 Public Class MainTests
 
     <Fact>

@@ -1,4 +1,4 @@
-''' <summary>Jobs 18 and 19: buying points and querying orders, with the billing stand-in.</summary>
+''' <summary>Buying points and querying orders, with the billing stand-in.</summary>
 Public Class OrderTests
 
     Private Shared Function BuyPoints() As Frm购买积分

@@ -1,4 +1,4 @@
-''' <summary>Jobs 7 to 13: the question windows.</summary>
+''' <summary>The question windows.</summary>
 Public Class QuestionTests
 
     <Fact>

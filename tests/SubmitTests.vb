@@ -1,4 +1,4 @@
-''' <summary>Job 14: submitting the paper, and the grading rules it rests on.</summary>
+''' <summary>Submitting the paper, and the grading rules it rests on.</summary>
 Public Class SubmitTests
 
     Private Shared Function Submit() As FrmSubmitComputer
